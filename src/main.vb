@@ -337,7 +337,7 @@ Public Class main
             For xloop = 0 To (selectboxw - 4 - 1)
                 For yloop = 0 To (selectboxh - 4 - 1)
                     selectedimage.SetPixel(xloop, yloop, MyImage.GetPixel(x + xloop, y + yloop))
-                    ResizeProgress.Value = (xloop * (selectboxh - 4 - 1) + (selectboxh - 4 - 1)) / ((selectboxw - 4 - 1) * (selectboxh - 4 - 1)) * 100
+                    ResizeProgress.Value = (xloop * (selectboxh - 4 - 1) + (selectboxh - 4 - 1)) / ((selectboxw - 4) * (selectboxh - 4 - 1)) * 100
                 Next yloop
             Next xloop
             ResizeProgress.Visible = False
