@@ -186,7 +186,7 @@ Partial Class main
         'M1440
         '
         Me.M1440.Index = 7
-        Me.M1440.Text = "1440 x 800"
+        Me.M1440.Text = "1440 x 900"
         '
         'M1600
         '

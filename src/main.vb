@@ -586,7 +586,7 @@ Public Class main
 
     End Sub
 
-    Private Sub M1680_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M1680.Click, M1600.Click
+    Private Sub M1680_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M1680.Click
 
         outputratiochange(1680, 1050)
         M1680.Checked = True
