@@ -37,6 +37,22 @@ Public Class CropTests
     End Sub
 
     <Fact>
+    Public Sub YesSetsTheSavedFileAsTheDesktopWallpaper()
+        ' feh keeps the wallpaper it sets in ~/.fehbg.
+        Dim home = NewWorkingFolder()
+        Environment.SetEnvironmentVariable("HOME", home)
+        Dim form = MainWithPicture(400, 300)
+        Try
+            Dim file = Path.GetFullPath("wallpaper.Jpeg")
+            Dim said = CropAndSave(form, file, 1, "Yes")
+            Assert.Equal("The image was set as your desktop wallpaper and saved to disk", said.Last())
+            Assert.Contains("'" & file & "'", IO.File.ReadAllText(Path.Combine(home, ".fehbg")))
+        Finally
+            form.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub AWriteThatFailsIsReported()
         NewWorkingFolder()
         Dim form = MainWithPicture(400, 300)
