@@ -72,7 +72,7 @@ Public Class RegForm
     End Sub
 
     Private Sub purchase_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles purchase.Click
-        Process.Start("http://www.wallpaper-shop.example")
+        Process.Start("xdg-open", "http://www.wallpaper-shop.example")
     End Sub
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click

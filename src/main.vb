@@ -769,7 +769,7 @@ Public Class main
 
     Private Sub help_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles help.Click
 
-        System.Diagnostics.Process.Start("help.pdf")
+        System.Diagnostics.Process.Start("xdg-open", "help.pdf")
 
     End Sub
 

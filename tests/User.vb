@@ -103,4 +103,24 @@ Module User
         Return form
     End Function
 
+    ''' <summary>
+    ''' Runs act with a desktop opener in place of xdg-open that records what it is asked to open
+    ''' and the folder it is asked from; returns the two.
+    ''' </summary>
+    Function Opened(ByVal act As Action) As String()
+        Dim opener = Path.Combine(Path.GetTempPath(), "wc-opener")
+        Dim record = Path.Combine(opener, "opened")
+        Directory.CreateDirectory(opener)
+        File.Delete(record)
+        File.WriteAllText(Path.Combine(opener, "xdg-open"), "#!/bin/sh" & vbLf & "printf '%s\n%s\n' ""$1"" ""$PWD"" > " & record & ".part && mv " & record & ".part " & record & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(opener, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", opener & ":" & Environment.GetEnvironmentVariable("PATH"))
+        act()
+        Dim waited = Stopwatch.StartNew()
+        While Not File.Exists(record) AndAlso waited.ElapsedMilliseconds < 10000
+            Threading.Thread.Sleep(50)
+        End While
+        Return File.ReadAllLines(record)
+    End Function
+
 End Module
