@@ -784,7 +784,7 @@ Public Class main
             wbox = PictureBox1.Size.Width
             hbox = wbox / SELECT_BOX_RATIO
         End If
-        If BOX_START_HEIGHT > PictureBox1.Size.Height Then 'scrren too small
+        If hbox > PictureBox1.Size.Height Then 'Box taller than the picture
             hbox = PictureBox1.Size.Height
             wbox = hbox * SELECT_BOX_RATIO
         End If

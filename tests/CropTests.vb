@@ -10,7 +10,7 @@ Public Class CropTests
 
     <Fact>
     Public Sub CropSavesTheBoxedPartStretchedAndWatermarkedInTheChosenFormat()
-        NewWorkingFolder()
+        FreshStart()
         Dim form = MainWithPicture(300, 200)
         Try
             ' A box narrower than 200 screen pixels over the red left half.
@@ -39,7 +39,7 @@ Public Class CropTests
     <Fact>
     Public Sub YesSetsTheSavedFileAsTheDesktopWallpaper()
         ' feh keeps the wallpaper it sets in ~/.fehbg.
-        Dim home = NewWorkingFolder()
+        Dim home = FreshStart()
         Environment.SetEnvironmentVariable("HOME", home)
         Dim form = MainWithPicture(400, 300)
         Try
@@ -54,7 +54,7 @@ Public Class CropTests
 
     <Fact>
     Public Sub AWriteThatFailsIsReported()
-        NewWorkingFolder()
+        FreshStart()
         Dim form = MainWithPicture(400, 300)
         Try
             Dim said = CropAndSave(form, New String("x"c, 300) & ".bmp", 2, "No")

@@ -11,7 +11,7 @@ Public Class OutputResolutionTests
 
     <Fact>
     Public Sub MenuAndComboSetTheOutputSizeOneCheckAndTheBoxRatio()
-        NewWorkingFolder()
+        FreshStart()
         Dim form As New WallpaperCreator.main()
         form.Show()
         Try

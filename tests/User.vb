@@ -74,8 +74,14 @@ Module User
         Return owner.GetType().GetField(name, BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic).GetValue(owner)
     End Function
 
-    ''' <summary>Makes an empty working folder, as the program finds ./ser.dat and help.pdf there.</summary>
-    Function NewWorkingFolder() As String
+    ''' <summary>
+    ''' Starts afresh: disposes the windows an earlier test left open and works in a new empty
+    ''' folder, as the program finds ./ser.dat there.
+    ''' </summary>
+    Function FreshStart() As String
+        For Each form In Application.OpenForms.Cast(Of Form)().ToList()
+            form.Dispose()
+        Next
         Dim folder = Path.Combine(Path.GetTempPath(), "wc-" & Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Environment.CurrentDirectory = folder
