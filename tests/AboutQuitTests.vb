@@ -5,17 +5,13 @@ Public Class AboutQuitTests
     Public Sub AboutShowsTheVersionAndAClickHidesIt()
         FreshStart()
         Dim form As New WallpaperCreator.main()
-        Try
-            form.Show()
-            form.about.PerformClick()
-            Dim box = CType(Field(form, "aboutform"), WallpaperCreator.about)
-            Assert.True(box.Visible)
-            Assert.Equal("Version  1.26f", box.versionnum.Text)
-            Raise(box, "OnClick", EventArgs.Empty)
-            Assert.False(box.Visible)
-        Finally
-            form.Dispose()
-        End Try
+        form.Show()
+        form.about.PerformClick()
+        Dim box = CType(Field(form, "aboutform"), WallpaperCreator.about)
+        Assert.True(box.Visible)
+        Assert.Equal("Version  1.26f", box.versionnum.Text)
+        Raise(box, "OnClick", EventArgs.Empty)
+        Assert.False(box.Visible)
     End Sub
 
     <Fact>

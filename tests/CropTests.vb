@@ -12,28 +12,24 @@ Public Class CropTests
     Public Sub CropSavesTheBoxedPartStretchedAndWatermarkedInTheChosenFormat()
         FreshStart()
         Dim form = MainWithPicture(300, 200)
-        Try
-            ' A box narrower than 200 screen pixels over the red left half.
-            For i = 1 To 4
-                form.BtnDecrease.PerformClick()
-            Next
-            Dim formats = {ImageFormat.Jpeg, ImageFormat.Bmp, ImageFormat.Gif}
-            For index = 1 To 3
-                Dim file = Path.GetFullPath("crop." & formats(index - 1).ToString())
-                Dim said = CropAndSave(form, file, index, "No")
-                Assert.Equal({"Save As", "would you like to set this image as your desktop wallpaper?", "Your selected image has been saved to disk"}, said)
-                Using saved As New Bitmap(file)
-                    Assert.Equal(formats(index - 1).Guid, saved.RawFormat.Guid)
-                    Assert.Equal(New Size(1024, 768), saved.Size)
-                    Dim watermark = saved.GetPixel(2, 2)
-                    Dim picture = saved.GetPixel(600, 500)
-                    Assert.True(watermark.R > 200 AndAlso watermark.G > 200 AndAlso watermark.B > 200, watermark.ToString())
-                    Assert.True(picture.R > 200 AndAlso picture.G < 60 AndAlso picture.B < 60, picture.ToString())
-                End Using
-            Next
-        Finally
-            form.Dispose()
-        End Try
+        ' A box narrower than 200 screen pixels over the red left half.
+        For i = 1 To 4
+            form.BtnDecrease.PerformClick()
+        Next
+        Dim formats = {ImageFormat.Jpeg, ImageFormat.Bmp, ImageFormat.Gif}
+        For index = 1 To 3
+            Dim file = Path.GetFullPath("crop." & formats(index - 1).ToString())
+            Dim said = CropAndSave(form, file, index, "No")
+            Assert.Equal({"Save As", "would you like to set this image as your desktop wallpaper?", "Your selected image has been saved to disk"}, said)
+            Using saved As New Bitmap(file)
+                Assert.Equal(formats(index - 1).Guid, saved.RawFormat.Guid)
+                Assert.Equal(New Size(1024, 768), saved.Size)
+                Dim watermark = saved.GetPixel(2, 2)
+                Dim picture = saved.GetPixel(600, 500)
+                Assert.True(watermark.R > 200 AndAlso watermark.G > 200 AndAlso watermark.B > 200, watermark.ToString())
+                Assert.True(picture.R > 200 AndAlso picture.G < 60 AndAlso picture.B < 60, picture.ToString())
+            End Using
+        Next
     End Sub
 
     <Fact>
@@ -42,26 +38,18 @@ Public Class CropTests
         Dim home = FreshStart()
         Environment.SetEnvironmentVariable("HOME", home)
         Dim form = MainWithPicture(400, 300)
-        Try
-            Dim file = Path.GetFullPath("wallpaper.Jpeg")
-            Dim said = CropAndSave(form, file, 1, "Yes")
-            Assert.Equal("The image was set as your desktop wallpaper and saved to disk", said.Last())
-            Assert.Contains("'" & file & "'", IO.File.ReadAllText(Path.Combine(home, ".fehbg")))
-        Finally
-            form.Dispose()
-        End Try
+        Dim file = Path.GetFullPath("wallpaper.Jpeg")
+        Dim said = CropAndSave(form, file, 1, "Yes")
+        Assert.Equal("The image was set as your desktop wallpaper and saved to disk", said.Last())
+        Assert.Contains("'" & file & "'", IO.File.ReadAllText(Path.Combine(home, ".fehbg")))
     End Sub
 
     <Fact>
     Public Sub AWriteThatFailsIsReported()
         FreshStart()
         Dim form = MainWithPicture(400, 300)
-        Try
-            Dim said = CropAndSave(form, New String("x"c, 300) & ".bmp", 2, "No")
-            Assert.Contains("Writing the Image to disk failed", said)
-        Finally
-            form.Dispose()
-        End Try
+        Dim said = CropAndSave(form, New String("x"c, 300) & ".bmp", 2, "No")
+        Assert.Contains("Writing the Image to disk failed", said)
     End Sub
 
 End Class

@@ -14,16 +14,12 @@ Public Class OutputResolutionTests
         FreshStart()
         Dim form As New WallpaperCreator.main()
         form.Show()
-        Try
-            form.M1600.PerformClick()
-            AssertOutput(form, form.M1600, 1600, 1200, 4 / 3)
-            form.M1440.PerformClick()
-            AssertOutput(form, form.M1440, 1440, 900, 1.6)
-            form.outputratiobox.Text = "1280 x 1024"
-            AssertOutput(form, form.M1280, 1280, 1024, 1.25)
-        Finally
-            form.Dispose()
-        End Try
+        form.M1600.PerformClick()
+        AssertOutput(form, form.M1600, 1600, 1200, 4 / 3)
+        form.M1440.PerformClick()
+        AssertOutput(form, form.M1440, 1440, 900, 1.6)
+        form.outputratiobox.Text = "1280 x 1024"
+        AssertOutput(form, form.M1280, 1280, 1024, 1.25)
     End Sub
 
 End Class

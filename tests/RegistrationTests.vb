@@ -11,54 +11,42 @@ Public Class RegistrationTests
     Public Sub WrongCodesAreRefusedAndNotWrittenByEnterOrTheButton()
         FreshStart()
         Dim form As New WallpaperCreator.main()
-        Try
-            Dim reg = Registration(form)
-            reg.SerialBox.Text = "ABC"
-            Dim said = Answering(Sub()
-                                     Raise(reg.SerialBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
-                                     Raise(reg.SerialBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
-                                 End Sub, Press("OK"))
-            ' Five characters, as many as a right code, but of the wrong sum.
-            reg.SerialBox.Text = "AAAAA"
-            said.AddRange(Answering(Sub() reg.Button2.PerformClick(), Press("OK")))
-            Assert.Equal({"Serial Code appears to be invalid", "Serial Code appears to be invalid"}, said)
-            Assert.False(File.Exists("ser.dat"))
-            Assert.False(WallpaperCreator.main.registered)
-            reg.Button1.PerformClick()
-            Assert.True(reg.IsDisposed)
-        Finally
-            form.Dispose()
-        End Try
+        Dim reg = Registration(form)
+        reg.SerialBox.Text = "ABC"
+        Dim said = Answering(Sub()
+                                 Raise(reg.SerialBox, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+                                 Raise(reg.SerialBox, "OnKeyPress", New KeyPressEventArgs(ChrW(13)))
+                             End Sub, Press("OK"))
+        ' Five characters, as many as a right code, but of the wrong sum.
+        reg.SerialBox.Text = "AAAAA"
+        said.AddRange(Answering(Sub() reg.Button2.PerformClick(), Press("OK")))
+        Assert.Equal({"Serial Code appears to be invalid", "Serial Code appears to be invalid"}, said)
+        Assert.False(File.Exists("ser.dat"))
+        Assert.False(WallpaperCreator.main.registered)
+        reg.Button1.PerformClick()
+        Assert.True(reg.IsDisposed)
     End Sub
 
     <Fact>
     Public Sub BuyOpensTheShopAddress()
         FreshStart()
         Dim form As New WallpaperCreator.main()
-        Try
-            Dim reg = Registration(form)
-            Assert.Equal("http://www.wallpaper-shop.example", Opened(Sub() reg.purchase.PerformClick())(0))
-        Finally
-            form.Dispose()
-        End Try
+        Dim reg = Registration(form)
+        Assert.Equal("http://www.wallpaper-shop.example", Opened(Sub() reg.purchase.PerformClick())(0))
     End Sub
 
     <Fact>
     Public Sub ASerDatOfTheWrongSumOrTooShortOpensTheRegistrationWindowAgain()
         FreshStart()
         Dim form As New WallpaperCreator.main()
-        Try
+        Registration(form).Dispose()
+        For Each code In {"""AAAAA""", """A"""}
+            File.WriteAllText("ser.dat", code & vbCrLf)
+            form.Registerbtn.PerformClick()
             Registration(form).Dispose()
-            For Each code In {"""AAAAA""", """A"""}
-                File.WriteAllText("ser.dat", code & vbCrLf)
-                form.Registerbtn.PerformClick()
-                Registration(form).Dispose()
-                Assert.False(WallpaperCreator.main.registered)
-                Assert.True(form.Registerbtn.Visible)
-            Next
-        Finally
-            form.Dispose()
-        End Try
+            Assert.False(WallpaperCreator.main.registered)
+            Assert.True(form.Registerbtn.Visible)
+        Next
     End Sub
 
     <Fact>
