@@ -234,8 +234,8 @@ Public Class main
         xbox = MousePosition.X - ((PictureBox1.Location.X + Me.Location.X) + FINE_TUNE_MOUSE_X + (wbox / 2))
         ybox = MousePosition.Y - ((PictureBox1.Location.Y + Me.Location.Y) + FINE_TUNE_MOUSE_Y + (hbox / 2))
 
-        ' Left and top are clamped first and right and bottom last. When the box is wider or
-        ' taller than the picture, the right or bottom rule wins and the position can go negative.
+        ' Left and top are clamped first and right and bottom last, never below 0, so a box as wide
+        ' or tall as the picture stays at its left or top edge.
         If xbox < 0 Then
             xbox = 0
         End If
@@ -244,10 +244,10 @@ Public Class main
         End If
         If xbox + wbox > PictureBox1.Size.Width Then
             ' The 2 extra pixels keep the right border of the box inside the picture box.
-            xbox = PictureBox1.Size.Width - (wbox + 2)
+            xbox = Math.Max(PictureBox1.Size.Width - (wbox + 2), 0)
         End If
         If ybox + hbox > PictureBox1.Size.Height Then
-            ybox = PictureBox1.Size.Height - (hbox + 2)
+            ybox = Math.Max(PictureBox1.Size.Height - (hbox + 2), 0)
         End If
         drawRect(New Rectangle(xbox, ybox, wbox, hbox))
 
@@ -284,7 +284,11 @@ Public Class main
                 g.DrawString(UNREGISTERED_MESSAGE, fnt1, drawBrush1, 10, 10)
                 drawBrush1.Color = Color.White
                 g.DrawString(UNREGISTERED_MESSAGE, fnt1, drawBrush1, 10, 30)
+                drawBrush1.Dispose()
+                fnt1.Dispose()
             End If
+            pen1.Dispose()
+            g.Dispose()
 
         End If
 
@@ -326,7 +330,7 @@ Public Class main
             ' trimmed from each size so the outline is not copied.
             Dim selectboxw As Integer = MyImage.Width * (wbox / PictureBox1.Width)
             Dim selectboxh As Integer = MyImage.Height * (hbox / PictureBox1.Height)
-            selectedimage = New Bitmap(selectboxw - 4, selectboxh - 4, MyImage.PixelFormat)
+            selectedimage = New Bitmap(selectboxw - 4, selectboxh - 4)
             Dim x As Integer = MyImage.Width * (xbox / PictureBox1.Width)
             Dim y As Integer = MyImage.Height * (ybox / PictureBox1.Height)
 
@@ -556,7 +560,7 @@ Public Class main
     Private Sub M1288_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles M1288.Click
 
         outputratiochange(1280, 800)
-        hbox = 1.6 * wbox
+        hbox = wbox / 1.6
         M1288.Checked = True
         outputratiobox.Text = "1280 x 800"
 

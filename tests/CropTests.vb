@@ -30,6 +30,12 @@ Public Class CropTests
                 Assert.True(picture.R > 200 AndAlso picture.G < 60 AndAlso picture.B < 60, picture.ToString())
             End Using
         Next
+        ' An indexed-colour GIF larger than its view, so the crop reads the original's pixels.
+        Using picture As New Bitmap(NewPicture(800, 600))
+            picture.Save("picture.gif", ImageFormat.Gif)
+        End Using
+        Answering(Sub() form.OpenImage.PerformClick(), Choose(Path.GetFullPath("picture.gif")))
+        Assert.Equal("Your selected image has been saved to disk", CropAndSave(form, Path.GetFullPath("gif.Jpeg"), 1, "No").Last())
     End Sub
 
     <Fact>

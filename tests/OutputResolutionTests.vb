@@ -18,6 +18,10 @@ Public Class OutputResolutionTests
         AssertOutput(form, form.M1600, 1600, 1200, 4 / 3)
         form.M1440.PerformClick()
         AssertOutput(form, form.M1440, 1440, 900, 1.6)
+        ' The same item twice: the combo text does not change, so its handler does not reset the box.
+        form.M1288.PerformClick()
+        form.M1288.PerformClick()
+        AssertOutput(form, form.M1288, 1280, 800, 1.6)
         form.outputratiobox.Text = "1280 x 1024"
         AssertOutput(form, form.M1280, 1280, 1024, 1.25)
     End Sub

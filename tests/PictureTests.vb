@@ -64,7 +64,7 @@ Public Class PictureTests
         form.WindowState = FormWindowState.Normal
         form.Size = New Size(900, 500)
         form.MaxSizeButton.PerformClick()
-        PointAt(form.PictureBox1, 100, 50)
+        PointAt(form.PictureBox1, 100, form.PictureBox1.Height - 5)
         Dim inside = Box(form)
         Assert.True(inside.X >= 0 AndAlso inside.Y >= 0 AndAlso inside.Bottom <= form.PictureBox1.Height, inside.ToString())
         Dim said = Answering(Sub() Raise(form.PictureBox1, "OnClick", EventArgs.Empty), Press("Cancel"))
