@@ -123,16 +123,13 @@ Public Class main
             ' The picture box shrinks to exactly the fitted image, so box coordinates scale
             ' linearly to image pixels when the selection is cropped.
             PictureBox1.ClientSize = New Size(ScreenImageWidth, ScreenImageHeight)
-            Dim ShrunkImage As New PictureBox
-            ShrunkImage.SizeMode = PictureBoxSizeMode.StretchImage
-            ShrunkImage.Image = MyImage
             ' Keeps the display bitmap at least 4x4 so a tiny window never asks Bitmap for a zero
             ' size. This runs after ClientSize is set, so the control keeps the smaller size.
             If (ScreenImageWidth < 4 Or ScreenImageHeight < 4) Then
                 ScreenImageWidth = 4
                 ScreenImageHeight = 4
             End If
-            displayImage = New Bitmap(ShrunkImage.Image, ScreenImageWidth, ScreenImageHeight)
+            displayImage = New Bitmap(MyImage, ScreenImageWidth, ScreenImageHeight)
             PictureBox1.Image = displayImage
 
         End If
@@ -347,12 +344,9 @@ Public Class main
             ResizeProgress.Visible = False
 
             'Resize the image here
-            Dim ShrunkImage As New PictureBox
-            ShrunkImage.SizeMode = PictureBoxSizeMode.StretchImage
-            ShrunkImage.Image = selectedimage
             ' Stretches the crop to the chosen output size whatever its own proportions are, so
             ' the box ratio must match the output ratio to avoid distortion.
-            selectedimage = New Bitmap(ShrunkImage.Image, outputwidth, outputheight)
+            selectedimage = New Bitmap(selectedimage, outputwidth, outputheight)
 
             'add watermark
             If registered = False And watermarkImage.Width < selectedimage.Width And watermarkImage.Height < selectedimage.Height Then
