@@ -110,13 +110,13 @@ Public Class main
             Dim Aspect As Double = MyImage.Size.Width / MyImage.Size.Height
             Dim DispAsp As Double = PictureBox1.Width / PictureBox1.Height
             Dim ScreenImageHeight, ScreenImageWidth As Integer
-            Dim BoardLengthGreaterWidth As Boolean = DispAsp > Aspect
+            Dim DisplayWiderThanImage As Boolean = DispAsp > Aspect
 
-            If BoardLengthGreaterWidth Then
+            If DisplayWiderThanImage Then
                 ScreenImageHeight = PictureBox1.Height
                 ScreenImageWidth = MyImage.Size.Width / (MyImage.Size.Height / PictureBox1.Height)
             End If
-            If Not BoardLengthGreaterWidth Then
+            If Not DisplayWiderThanImage Then
                 ScreenImageWidth = PictureBox1.Width
                 ScreenImageHeight = MyImage.Size.Height / (MyImage.Size.Width / PictureBox1.Width)
             End If
